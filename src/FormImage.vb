@@ -8,7 +8,7 @@ Public Class FormImage
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        con = New MySqlConnection("Server=localhost;Port=xxxx;Database=user;Uid=xxxx;Pwd=xxxxx;")
+        con = New MySqlConnection("Server=localhost;Port=3306;Database=user;Uid=imagesaving;Pwd=imagesaving;")
     End Sub
     Public Function previewme() As DataTable
         Try
