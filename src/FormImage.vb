@@ -27,7 +27,7 @@ Public Class FormImage
 
         Catch ex As Exception
             ' On error the function returns Nothing, so callers bind the grid to Nothing.
-            MsgBox(ex)
+            MsgBox(ex.Message)
             Exit Function
         End Try
     End Function
@@ -138,7 +138,7 @@ Public Class FormImage
 
         Catch ex As Exception
             con.Close()
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
 
     End Sub
