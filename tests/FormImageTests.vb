@@ -23,8 +23,14 @@ Public Class FormImageTests
         Sql("DELETE FROM user.sample WHERE idno LIKE @p0", "test-%")
     End Sub
 
+    Private Shared Function Store(bytes As Byte()) As String
+        Dim id = NewId()
+        Sql("INSERT INTO user.sample(idno, userimg) VALUES(@p0, @p1)", id, bytes)
+        Return id
+    End Function
+
     Private Shared Function NewPicture(width As Integer, height As Integer) As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), NewId() & ".png")
+        Dim path = IO.Path.GetFullPath(NewId() & ".png")
         Using bmp As New Bitmap(width, height)
             bmp.Save(path, Imaging.ImageFormat.Png)
         End Using
@@ -74,8 +80,7 @@ Public Class FormImageTests
 
     <Fact>
     Public Sub Start_ListsEveryStoredPicture()
-        Dim id = NewId()
-        Sql("INSERT INTO user.sample(idno, userimg) VALUES(@p0, @p1)", id, File.ReadAllBytes(NewPicture(4, 4)))
+        Dim id = Store(File.ReadAllBytes(NewPicture(4, 4)))
         Using form = OpenForm()
             Assert.Equal(CLng(Sql("SELECT COUNT(*) FROM user.sample")), form.grd.Rows.Count)
             Assert.Equal("Preview", GridRow(form, id).Cells("action").Value)
@@ -94,7 +99,7 @@ Public Class FormImageTests
 
     <Fact>
     Public Sub Upload_OfNoPictureSaysSoAndGoesOn()
-        Dim path = IO.Path.GetTempFileName()
+        Dim path = IO.Path.GetFullPath("not-a-picture.jpg")
         File.WriteAllText(path, "not a picture")
         Using form = OpenForm()
             Dim shown = Answering(AddressOf form.btnUpload.PerformClick, path)
@@ -119,9 +124,8 @@ Public Class FormImageTests
 
     <Fact>
     Public Sub Save_OfAStoredIdShowsTheDatabaseError()
-        Dim id = NewId()
         Dim stored = File.ReadAllBytes(NewPicture(4, 4))
-        Sql("INSERT INTO user.sample(idno, userimg) VALUES(@p0, @p1)", id, stored)
+        Dim id = Store(stored)
         Using form = OpenForm()
             Answering(AddressOf form.btnUpload.PerformClick, NewPicture(5, 5))
             form.txtID.Text = id
@@ -132,9 +136,8 @@ Public Class FormImageTests
 
     <Fact>
     Public Sub Preview_ShowsTheRowsPicture()
-        Dim id = NewId()
         Dim bytes = File.ReadAllBytes(NewPicture(16, 9))
-        Sql("INSERT INTO user.sample(idno, userimg) VALUES(@p0, @p1)", id, bytes)
+        Dim id = Store(bytes)
         Using form = OpenForm()
             ' What a click on the row's Preview button raises.
             Dim click = GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
