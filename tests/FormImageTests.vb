@@ -74,6 +74,13 @@ Public Class FormImageTests
         Return shown
     End Function
 
+    ' Uploads file, types id and presses Save; returns the texts of the boxes that Save showed.
+    Private Shared Function SaveAs(form As FormImage, file As String, id As String) As List(Of String)
+        Answering(AddressOf form.btnUpload.PerformClick, file)
+        form.txtID.Text = id
+        Return Answering(AddressOf form.btnSave.PerformClick)
+    End Function
+
     Private Shared Function GridRow(form As FormImage, id As String) As DataGridViewRow
         Return form.grd.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("idno").Value = id)
     End Function
@@ -113,9 +120,7 @@ Public Class FormImageTests
         Dim path = NewPicture(12, 8)
         Dim id = NewId()
         Using form = OpenForm()
-            Answering(AddressOf form.btnUpload.PerformClick, path)
-            form.txtID.Text = id
-            Assert.Equal({"Successfully saved!"}, Answering(AddressOf form.btnSave.PerformClick))
+            Assert.Equal({"Successfully saved!"}, SaveAs(form, path, id))
             Assert.Equal(File.ReadAllBytes(path), Sql("SELECT userimg FROM user.sample WHERE idno = @p0", id))
             Assert.Null(form.pBox.BackgroundImage)
             Assert.NotNull(GridRow(form, id))
@@ -127,9 +132,7 @@ Public Class FormImageTests
         Dim stored = File.ReadAllBytes(NewPicture(4, 4))
         Dim id = Store(stored)
         Using form = OpenForm()
-            Answering(AddressOf form.btnUpload.PerformClick, NewPicture(5, 5))
-            form.txtID.Text = id
-            Assert.Contains("Duplicate entry", Answering(AddressOf form.btnSave.PerformClick).Single())
+            Assert.Contains("Duplicate entry", SaveAs(form, NewPicture(5, 5), id).Single())
             Assert.Equal(stored, Sql("SELECT userimg FROM user.sample WHERE idno = @p0", id))
         End Using
     End Sub
