@@ -37,6 +37,7 @@ Public Class FormImage
         ' preview must be released before the file is recreated below.
         If pBox1.BackgroundImage IsNot Nothing Then
             pBox1.BackgroundImage.Dispose()
+            pBox1.BackgroundImage = Nothing
         End If
 
         Dim dsFoto As DataSet
@@ -59,6 +60,7 @@ Public Class FormImage
         Catch ex As Exception
             MsgBox(ex.Message())
             con.Close()
+            Exit Sub
         End Try
 
         dtFoto = dsFoto.Tables(0)

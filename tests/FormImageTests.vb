@@ -144,9 +144,15 @@ Public Class FormImageTests
         Using form = OpenForm()
             ' What a click on the row's Preview button raises.
             Dim click = GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-            click.Invoke(form.grd, {New DataGridViewCellEventArgs(form.grd.Columns("action").Index, GridRow(form, id).Index)})
+            Dim preview = Sub() click.Invoke(form.grd, {New DataGridViewCellEventArgs(form.grd.Columns("action").Index, GridRow(form, id).Index)})
+            preview()
             Assert.Equal(New Size(16, 9), form.pBox1.BackgroundImage.Size)
             Assert.Equal(bytes, File.ReadAllBytes("image.jpg"))
+
+            ' With the database out of reach, Preview shows the error and the form goes on.
+            Dim con As MySqlConnection = GetType(FormImage).GetField("con", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+            con.ConnectionString = Connection.Replace("Port=3306", "Port=1")
+            Assert.Contains("Unable to connect", Answering(preview).Single())
         End Using
     End Sub
 End Class
