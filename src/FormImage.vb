@@ -99,7 +99,9 @@ Public Class FormImage
                     mFile = OpenFileDialog.FileName
                     ' Save reads the file again from this path, not from the image shown in pBox.
                     fullPath = mFile
+                    Dim oldImage As Image = pBox.BackgroundImage
                     pBox.BackgroundImage = System.Drawing.Image.FromFile(mFile)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                 End If
 
 
@@ -134,6 +136,7 @@ Public Class FormImage
             command.ExecuteNonQuery()
 
             MsgBox("Successfully saved!")
+            If pBox.BackgroundImage IsNot Nothing Then pBox.BackgroundImage.Dispose()
             pBox.BackgroundImage = Nothing
             grd.DataSource = previewme()
             con.Close()
