@@ -83,7 +83,6 @@ Public Class FormImage
 
     Private Sub btnUpload_Click(sender As Object, e As EventArgs) Handles btnUpload.Click
         Dim streamer As Stream = Nothing
-        Dim fd As OpenFileDialog = New OpenFileDialog()
         OpenFileDialog.InitialDirectory = "c:\"
         OpenFileDialog.Filter = "JPEG (*.jpg;*.jpeg)|*.jpg|PNG (*.png)|*.png"
 
