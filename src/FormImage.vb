@@ -17,12 +17,12 @@ Public Class FormImage
             ' clicking it triggers fetchImage.
             query = "SELECT 'Preview' as action, idno,userimg FROM user.sample"
 
-            Dim cmd As MySqlDataAdapter
+            Dim adapter As MySqlDataAdapter
             Dim dsMain As New DataSet
             ' Fill opens and closes the connection itself when it is closed, and leaves it open
             ' when it is already open.
-            cmd = New MySqlDataAdapter(query, con)
-            cmd.Fill(dsMain, "data")
+            adapter = New MySqlDataAdapter(query, con)
+            adapter.Fill(dsMain, "data")
             Return dsMain.Tables("data")
 
         Catch ex As Exception
@@ -49,12 +49,12 @@ Public Class FormImage
 
         Try
 
-            Dim sqlCadapter As New MySqlDataAdapter
+            Dim adapter As New MySqlDataAdapter
             con.Open()
-            sqlCadapter.SelectCommand = New MySqlCommand("SELECT idno,userimg FROM user.sample WHERE idno = ?idno", con)
-            sqlCadapter.SelectCommand.Parameters.Add(New MySqlParameter("@idno", id))
+            adapter.SelectCommand = New MySqlCommand("SELECT idno,userimg FROM user.sample WHERE idno = ?idno", con)
+            adapter.SelectCommand.Parameters.Add(New MySqlParameter("@idno", id))
             dsFoto = New DataSet("dset")
-            sqlCadapter.Fill(dsFoto)
+            adapter.Fill(dsFoto)
             dtFoto = dsFoto.Tables(0)
             con.Close()
         Catch ex As Exception
