@@ -92,14 +92,12 @@ Public Class FormImage
         If OpenFileDialog.ShowDialog() = DialogResult.OK Then
             Try
 
-                Dim mFile As String
                 streamer = OpenFileDialog.OpenFile()
                 If Not streamer Is Nothing Then
-                    mFile = OpenFileDialog.FileName
                     ' Save reads the file again from this path, not from the image shown in pBox.
-                    fullPath = mFile
+                    fullPath = OpenFileDialog.FileName
                     Dim oldImage As Image = pBox.BackgroundImage
-                    pBox.BackgroundImage = System.Drawing.Image.FromFile(mFile)
+                    pBox.BackgroundImage = System.Drawing.Image.FromFile(fullPath)
                     If oldImage IsNot Nothing Then oldImage.Dispose()
                 End If
 
